@@ -17,6 +17,103 @@ Module GraphicsRoutines
     Public CompositeColor As Color = Color.SeaGreen
     Dim RMSColor As Color = Color.Lime
 
+    ''' <summary>
+    ''' Draws the azimuth plot as a square, as large as the bounds allow below YOffset and centred
+    ''' across them, then moves YOffset to just below it. 0 degrees is at the top and angles run
+    ''' clockwise; the point of angle a is drawn at a + Rotation. frmMain's Relative Field / Log
+    ''' Magnitude choice picks the array column, as PlotStyles numbers them. Only the size of Bounds
+    ''' is used, because a printed page draws from its margin origin.
+    ''' </summary>
+    Public Sub DrawAzim(ByVal Bounds As Rectangle, ByVal g As Graphics, ByVal Rotation As Integer, ByVal Composite As Boolean, ByRef YOffset As Single)
+        Const LogRange As Double = 40      ' dB from the floor at the centre to the outer circle
+        Const Rings As Integer = 4
+        Dim Style As PlotStyles
+        Dim Top As Double
+        Dim Floor As Double
+        Dim LabelFont As New Font("Arial", 8, FontStyle.Regular)
+        Dim Margin As Single
+        Dim Size As Single
+        Dim Radius As Single
+        Dim Centre As PointF
+        Dim i As Integer
+
+        If frmMain.rbRelativeField.Checked Then
+            Style = PlotStyles.RelativeField
+            Top = MaxRF
+        Else
+            Style = PlotStyles.LogMagnitude
+            Top = 20 * Log10(MaxRF)
+        End If
+        Floor = Top - LogRange
+
+        ' The angle labels sit outside the outer circle, in a margin two text lines wide.
+        Margin = 2 * g.MeasureString("360", LabelFont).Height
+        Size = Min(Bounds.Width, Bounds.Height - YOffset)
+        Radius = Max(Size / 2 - Margin, 1)
+        Centre = New PointF(Bounds.Width / 2.0F, YOffset + Size / 2)
+
+        ' Grid circles, the outer one dark
+        Dim LightPen As New Pen(LightLineColor)
+        Dim DarkPen As New Pen(DarkLineColor)
+        For i = 1 To Rings
+            g.DrawEllipse(If(i = Rings, DarkPen, LightPen), Centre.X - Radius * i / Rings, Centre.Y - Radius * i / Rings, 2 * Radius * i / Rings, 2 * Radius * i / Rings)
+        Next i
+
+        ' Radials every 10 degrees, the axes dark, with a label every 30 degrees
+        Dim strF As New StringFormat()
+        strF.Alignment = StringAlignment.Center
+        strF.LineAlignment = StringAlignment.Center
+        For i = 0 To 350 Step 10
+            g.DrawLine(If(i Mod 90 = 0, DarkPen, LightPen), Centre, PolarPoint(Centre, Radius, i))
+            If i Mod 30 = 0 Then
+                g.DrawString(i.ToString, LabelFont, Brushes.Black, PolarPoint(Centre, Radius + Margin / 2, i), strF)
+            End If
+        Next i
+
+        ' The RMS field circle
+        Dim RMSRadius As Single = PlotRadius(If(Style = PlotStyles.RelativeField, TargetHRMS, 20 * Log10(TargetHRMS)), Style, Top, Floor, Radius)
+        g.DrawEllipse(New Pen(RMSColor, 2), Centre.X - RMSRadius, Centre.Y - RMSRadius, 2 * RMSRadius, 2 * RMSRadius)
+
+        ' The patterns: H and V, or the larger of the two at each angle
+        Dim HPoints(AzimArrayNum) As PointF
+        Dim VPoints(AzimArrayNum) As PointF
+        For i = 0 To AzimArrayNum
+            If Composite Then
+                HPoints(i) = PolarPoint(Centre, PlotRadius(Max(HpolArray(i, Style), VpolArray(i, Style)), Style, Top, Floor, Radius), i + Rotation)
+            Else
+                HPoints(i) = PolarPoint(Centre, PlotRadius(HpolArray(i, Style), Style, Top, Floor, Radius), i + Rotation)
+                VPoints(i) = PolarPoint(Centre, PlotRadius(VpolArray(i, Style), Style, Top, Floor, Radius), i + Rotation)
+            End If
+        Next i
+        If Composite Then
+            g.DrawLines(New Pen(CompositeColor, 2), HPoints)
+        Else
+            g.DrawLines(New Pen(VPattColor, 2), VPoints)
+            g.DrawLines(New Pen(HPattColor, 2), HPoints)
+        End If
+
+        YOffset = YOffset + Size
+
+    End Sub
+
+    ''' <summary>
+    ''' The distance from the centre for a value: relative field from 0 to Top, log magnitude from
+    ''' Floor to Top. Values under the floor, minus infinity among them, stay at the centre.
+    ''' </summary>
+    Private Function PlotRadius(ByVal Value As Double, ByVal Style As PlotStyles, ByVal Top As Double, ByVal Floor As Double, ByVal Radius As Single) As Single
+        If Style = PlotStyles.LogMagnitude Then
+            Return CSng(Radius * Max(Value - Floor, 0) / (Top - Floor))
+        End If
+        Return CSng(Radius * Value / Top)
+    End Function
+
+    ''' <summary>
+    ''' The point at a distance from the centre in a compass direction: 0 degrees up, clockwise.
+    ''' </summary>
+    Private Function PolarPoint(ByVal Centre As PointF, ByVal Distance As Single, ByVal Degrees As Double) As PointF
+        Return New PointF(CSng(Centre.X + Distance * Sin(Degrees * PI / 180)), CSng(Centre.Y - Distance * Cos(Degrees * PI / 180)))
+    End Function
+
     Public Sub PrintTabulations(ByVal e As System.Drawing.Printing.PrintPageEventArgs, iRotation As Integer, Composite As Boolean)
         Dim FrontMatterYposition As Single
         FrontMatterYposition = PrintHeader(e, frmMain.TxtCall.Text, Freq2Ch(Val(frmMain.cbFreq.Text)), Trim(frmMain.TxtLoc.Text), Trim(frmMain.TxtCustomer.Text), Trim(frmMain.cbAntennaType.Text))
