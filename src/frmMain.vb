@@ -631,6 +631,8 @@ Partial Friend Class frmMain
 			Width = CInt(SavedStateregKey.GetValue("Width", Width.ToString))
 			Height = CInt(SavedStateregKey.GetValue("Height", Height.ToString))
             Location = New System.Drawing.Point(CInt(SavedStateregKey.GetValue("X", Location.X.ToString)), CInt(SavedStateregKey.GetValue("Y", Location.Y.ToString)))
+            ' Mono places a CenterScreen window after Load, which would move it off the saved place.
+            StartPosition = FormStartPosition.Manual
         End If
 
 		' Once SPM is stored, every later session starts in this mode without the prompt.
