@@ -52,7 +52,7 @@ Public Module Gui
                 End Try
                 Done.Set()
             End Sub)
-        If Not Done.Wait(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("The test body did not finish.")
+        If Not Done.Wait(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("The test body did not finish.")
         If Failure IsNot Nothing Then Throw New Exception(Failure.ToString(), Failure)
     End Sub
 
@@ -83,9 +83,10 @@ Public Module Gui
     End Function
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        Handled.RemoveWhere(Function(f) Not f.Visible)
         For Each Dialog In Application.OpenForms.Cast(Of Form)().ToList()
             If Dialog.Modal AndAlso Dialog.Visible AndAlso Handled.Add(Dialog) Then
+                ' A dialog shown again, as the program's own dialogs are, is answered again.
+                AddHandler Dialog.VisibleChanged, Sub() If Not Dialog.Visible Then Handled.Remove(Dialog)
                 Try
                     If Dialog.GetType().Name = "MessageBoxForm" Then
                         Shown.Add(CStr(Dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
