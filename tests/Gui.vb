@@ -87,20 +87,25 @@ Public Module Gui
             If Dialog.Modal AndAlso Dialog.Visible AndAlso Handled.Add(Dialog) Then
                 ' A dialog shown again, as the program's own dialogs are, is answered again.
                 AddHandler Dialog.VisibleChanged, Sub() If Not Dialog.Visible Then Handled.Remove(Dialog)
-                Try
-                    If Dialog.GetType().Name = "MessageBoxForm" Then
-                        Shown.Add(CStr(Dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
-                        Click(Dialog, Reply)
-                    ElseIf OnDialog IsNot Nothing Then
-                        OnDialog(Dialog)
-                    Else
-                        Dialog.Close()
-                    End If
-                Catch ex As Exception
-                    If Failure Is Nothing Then Failure = ex
-                    Dialog.Close()
-                End Try
+                ' Answered from the dialog's own loop, so that what the answer opens is answered too.
+                Dialog.BeginInvoke(New MethodInvoker(Sub() Answer(Dialog)))
             End If
         Next
+    End Sub
+
+    Private Sub Answer(ByVal Dialog As Form)
+        Try
+            If Dialog.GetType().Name = "MessageBoxForm" Then
+                Shown.Add(CStr(Dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
+                Click(Dialog, Reply)
+            ElseIf OnDialog IsNot Nothing Then
+                OnDialog(Dialog)
+            Else
+                Dialog.Close()
+            End If
+        Catch ex As Exception
+            If Failure Is Nothing Then Failure = ex
+            Dialog.Close()
+        End Try
     End Sub
 End Module
