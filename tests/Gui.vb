@@ -17,7 +17,7 @@ Public Module Gui
 
     ''' <summary>The texts of the message boxes shown during the test, in order.</summary>
     Public ReadOnly Shown As New List(Of String)()
-    ''' <summary>The button that answers a message box.</summary>
+    ''' <summary>The button that answers a message box, where it has one; else OK.</summary>
     Public Reply As String
     ''' <summary>What the test does with any other dialog; without it the dialog is closed.</summary>
     Public OnDialog As Action(Of Form)
@@ -97,7 +97,8 @@ Public Module Gui
         Try
             If Dialog.GetType().Name = "MessageBoxForm" Then
                 Shown.Add(CStr(Dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)))
-                Click(Dialog, Reply)
+                Dim Buttons = AllControls(Dialog).OfType(Of Button)().Select(Function(b) b.Text.Replace("&", ""))
+                Click(Dialog, If(Buttons.Contains(Reply), Reply, "OK"))
             ElseIf OnDialog IsNot Nothing Then
                 OnDialog(Dialog)
             Else
