@@ -57,8 +57,9 @@ Public Class PlotTests
         Run(Sub()
                 Dim Main = Choose("DCRM", "88.1 MHz", "Side Pole", Nothing, "FM0001-P0412045")
                 Dim HV = Plot(Main)
-                Assert.Subset(Colours(HV), New HashSet(Of Integer) From {Color.Blue.ToArgb(), Color.Red.ToArgb(), Color.Lime.ToArgb()})
-                Assert.DoesNotContain(Color.SeaGreen.ToArgb(), Colours(HV))
+                Dim HVColours = Colours(HV)
+                Assert.Subset(HVColours, New HashSet(Of Integer) From {Color.Blue.ToArgb(), Color.Red.ToArgb(), Color.Lime.ToArgb()})
+                Assert.DoesNotContain(Color.SeaGreen.ToArgb(), HVColours)
                 Main.rbLogMagnitude.Checked = True
                 Pump()
                 Assert.False(Same(HV, Plot(Main)))
