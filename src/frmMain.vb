@@ -737,6 +737,8 @@ Partial Friend Class frmMain
     Public Sub MnuPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuPrint.Click
         If PatternSelected Then
             If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Mono's preview leaves its controller on the document: the printer's is put back here.
+                PrintDocument1.PrintController = New PrintControllerWithStatusDialog(New System.Drawing.Printing.StandardPrintController())
                 PrintDocument1.Print()
             End If
         Else
@@ -801,6 +803,8 @@ Partial Friend Class frmMain
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
         If PatternSelected Then
+            ' Mono would preview through a print's status dialog controller left on the document.
+            PrintDocument1.PrintController = Nothing
             PrintPreviewDialog1.ShowDialog()
         Else
             MsgBox("Please select patterns first.")

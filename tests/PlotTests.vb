@@ -45,11 +45,30 @@ Public Class PlotTests
         Return Page
     End Function
 
-    Private Shared Function PrintedPages(ByVal Main As frmMain, ByVal Print As Action) As Integer
-        Dim Pages = 0
-        AddHandler Main.PrintDocument1.PrintPage, Sub() Pages += 1
-        Print()
-        Return Pages
+    ''' <summary>
+    ''' The pages that File > Print (OK in its dialog), or Print Preview, sends through PrintDocument1:
+    ''' one each, True where the page went to the preview.
+    ''' </summary>
+    Private Shared Function Pages(ByVal Main As frmMain, ByVal Preview As Boolean) As List(Of Boolean)
+        Dim Sent As New List(Of Boolean)()
+        Dim Record As PrintPageEventHandler = Sub(s, e) Sent.Add(CType(s, PrintDocument).PrintController.IsPreview)
+        AddHandler Main.PrintDocument1.PrintPage, Record
+        If Preview Then
+            OnDialog = Sub(d)
+                           Assert.Same(Main.PrintPreviewDialog1, d)
+                           Dim Until = Now.AddSeconds(10)
+                           While Sent.Count < 2 And Now < Until
+                               Pump()
+                           End While
+                           d.Close()
+                       End Sub
+            Main.PrintPreviewToolStripMenuItem.PerformClick()
+        Else
+            OnDialog = Sub(d) Click(d, "OK")
+            Main.MnuPrint_Click(Nothing, EventArgs.Empty)
+        End If
+        RemoveHandler Main.PrintDocument1.PrintPage, Record
+        Return Sent
     End Function
 
     <Fact>
@@ -109,36 +128,24 @@ Public Class PlotTests
     End Sub
 
     <Fact>
-    Public Sub PrintSendsTwoPagesToThePrinterOrFourWithComposite()
+    Public Sub PrintAfterAPreviewSendsTwoPagesToThePrinterOrFourWithComposite()
         Run(Sub()
                 Dim Main = Choose("DCRM", "107.9 MHz", "Leg Mount", "24 in", "FM0003-L0012000")
-                OnDialog = Sub(d) Click(d, "OK")
-                Assert.Equal(2, PrintedPages(Main, Sub() Main.MnuPrint_Click(Nothing, EventArgs.Empty)))
+                Pages(Main, True)
+                Assert.Equal({False, False}, Pages(Main, False))
                 Assert.Equal("PDF", Main.PrintDocument1.PrinterSettings.PrinterName)
                 Main.rbComposite.Checked = True
-                Assert.Equal(4, PrintedPages(Main, Sub() Main.MnuPrint_Click(Nothing, EventArgs.Empty)))
+                Assert.Equal({False, False, False, False}, Pages(Main, False))
                 Assert.Empty(Shown)
             End Sub)
     End Sub
 
     <Fact>
-    Public Sub PrintPreviewShowsThePages()
+    Public Sub PrintPreviewAfterAPrintShowsThePagesAndPrintsNone()
         Run(Sub()
                 Dim Main = Choose("DCRM", "88.1 MHz", "Side Pole", Nothing, "FM0002-P0418090")
-                Dim Preview As Form = Nothing
-                Dim Pages = 0
-                AddHandler Main.PrintDocument1.PrintPage, Sub() Pages += 1
-                OnDialog = Sub(d)
-                               Preview = d
-                               Dim Until = Now.AddSeconds(10)
-                               While Pages < 2 And Now < Until
-                                   Pump()
-                               End While
-                               d.Close()
-                           End Sub
-                Main.PrintPreviewToolStripMenuItem.PerformClick()
-                Assert.Same(Main.PrintPreviewDialog1, Preview)
-                Assert.Equal(2, Pages)
+                Pages(Main, False)
+                Assert.Equal({True, True}, Pages(Main, True))
             End Sub)
     End Sub
 
