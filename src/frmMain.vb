@@ -727,7 +727,12 @@ Partial Friend Class frmMain
 		Try
 			' A bare file name is resolved by the shell, so the help file has to be found from the
 			' working directory.
-			System.Diagnostics.Process.Start(HelpFileName)
+			' Mono on Unix finds xdg-open for a document but never runs it, so the file is handed to it.
+			If Environment.OSVersion.Platform = PlatformID.Unix AndAlso System.IO.File.Exists(HelpFileName) Then
+				System.Diagnostics.Process.Start("xdg-open", HelpFileName)
+			Else
+				System.Diagnostics.Process.Start(HelpFileName)
+			End If
 		Catch
 			MsgBox("Could not open the help file " & HelpFileName, , "File not found")
 		End Try
@@ -829,7 +834,12 @@ Partial Friend Class frmMain
         Dim HelpFileName As String
         HelpFileName = "FMPV_Intro.chm"
         Try
-            System.Diagnostics.Process.Start(HelpFileName)
+            ' Mono on Unix finds xdg-open for a document but never runs it, so the file is handed to it.
+            If Environment.OSVersion.Platform = PlatformID.Unix AndAlso System.IO.File.Exists(HelpFileName) Then
+                System.Diagnostics.Process.Start("xdg-open", HelpFileName)
+            Else
+                System.Diagnostics.Process.Start(HelpFileName)
+            End If
         Catch
             MsgBox("Could not open the Intro file " & HelpFileName, , "File not found")
         End Try

@@ -26,6 +26,33 @@ Public Class HelpTests
     End Sub
 
     <Fact>
+    Public Sub IntroductionAndHowToUseHandTheirFilesToTheViewer()
+        Run(Sub()
+                Dim Main = Start()
+                ' A recording xdg-open, first on PATH, stands where the system's opener is.
+                Dim Bin = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "FMPatternViewer.Opener")).FullName
+                Dim Opened = Path.Combine(Bin, "opened")
+                File.Delete(Opened)
+                File.WriteAllText(Path.Combine(Bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & Opened & "'" & vbLf)
+                Process.Start("chmod", "+x " & Path.Combine(Bin, "xdg-open")).WaitForExit()
+                Dim OldPath = Environment.GetEnvironmentVariable("PATH")
+                Environment.SetEnvironmentVariable("PATH", Bin & ":" & OldPath)
+                Try
+                    Main.IntroductionToolStripMenuItem.PerformClick()
+                    Main.MnuHelp_Click(Nothing, EventArgs.Empty)
+                    Dim Until = Now.AddSeconds(10)
+                    While (Not File.Exists(Opened) OrElse File.ReadAllLines(Opened).Length < 2) And Now < Until
+                        Pump()
+                    End While
+                    Assert.Equal({"FMPV_HowToUse.chm", "FMPV_Intro.chm"}, File.ReadAllLines(Opened).OrderBy(Function(s) s))
+                    Assert.Empty(Shown)
+                Finally
+                    Environment.SetEnvironmentVariable("PATH", OldPath)
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AMissingHelpFileSaysItCouldNotBeOpened()
         Run(Sub()
                 Dim Main = Start()
