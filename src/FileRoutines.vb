@@ -130,6 +130,7 @@ Module FileRoutines
 
         Exit Sub
 HandleError:
+        FileClose(2)
         MsgBox(ErrorToString(Err.Number) & vbCrLf & vbCrLf & "Error during load of elevation pattern." & vbCrLf & "This may effect the exporting function.")
         Err.Clear()
         Exit Sub

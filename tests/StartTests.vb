@@ -20,6 +20,22 @@ Public Class StartTests
                 Assert.Equal("107.9 MHz", Main.cbFreq.Items(99))
                 Dim Drawing = GetType(frmMain).Assembly.GetType("FMPatternViewer.FileRoutines").GetField("ElDrawingnum", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
                 Assert.Equal("EL-0001", Drawing.GetValue(Nothing))
+
+                ' An elevation file with too many points fails to load, and the next start loads again.
+                Dim Elevation = Path.Combine(Output, "EXPORTELPATT.EL")
+                Dim Good = File.ReadAllBytes(Elevation)
+                Try
+                    File.AppendAllLines(Elevation, Enumerable.Repeat("90,0", 1803))
+                    Quit()
+                    Start()
+                    Assert.EndsWith("Error during load of elevation pattern." & vbCrLf & "This may effect the exporting function.", Shown.Single())
+                Finally
+                    File.WriteAllBytes(Elevation, Good)
+                End Try
+                Quit()
+                Shown.Clear()
+                Start()
+                Assert.Empty(Shown)
             End Sub)
     End Sub
 
