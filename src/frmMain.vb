@@ -231,6 +231,8 @@ Partial Friend Class frmMain
 
 		' Read the patterns
 		Dim filename As String
+		' The pattern counts as selected again only once both files load.
+		PatternSelected = False
 		filename = CurrentPatternFolder & "\" & CStr(lbPatterns.SelectedItem) & "H.AZ"
 		If System.IO.File.Exists(filename) Then
 			HPattOK = FillAzimData(filename, HpolArray, HGain)

@@ -133,8 +133,11 @@ Public Class StartTests
                 File.Copy(ShortH, ShortH.Replace("H.AZ", "V.AZ"))
                 Try
                     Main.cbMountStyle.SelectedItem = "Side Pole"
+                    Main.lbPatterns.SelectedItem = "FM0001-P0412045"
                     Main.lbPatterns.SelectedItem = "FM0008-P0412045"
-                    Assert.Equal({"Vertical Polarization Pattern Not Found"}, Shown)
+                    ' After a good pattern, a half-loaded one leaves nothing to export.
+                    Main.MnuExport_Click(Nothing, EventArgs.Empty)
+                    Assert.Equal({"Vertical Polarization Pattern Not Found", "Please select patterns first."}, Shown)
                     Shown.Clear()
                     Main.lbPatterns.SelectedItem = "FM0009-P0412045"
                     Dim Count = "Wrong Number of Data Points." & vbCrLf & vbCrLf & "360 Expected" & vbCrLf & "359 Found"
