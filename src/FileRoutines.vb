@@ -155,9 +155,8 @@ HandleError:
         ' xm3 to x11, while Save_RadioSoft uses the module-level value.
         Dim ElNumPnts As Integer
 
-        ' Copies are 1-based, and index 0 stays unused. More than 300 points between xm3 and x11
-        ' overruns these arrays.
-        ReDim ang(300), ampfld(300)
+        ' Copies are 1-based, and index 0 stays unused. xm3 is at least 1, so x11 places hold them.
+        ReDim ang(x11), ampfld(x11)
         i = 0
         For j = xm3 To x11
             i = i + 1

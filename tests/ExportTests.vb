@@ -225,6 +225,23 @@ Public Class ExportTests
                 ExportHFilename = Path.Combine(Folder, "floor.pat")
                 FileRoutines.Save_EDX()
                 Assert.Equal("5,0.0001", Lines("floor.pat")(6))
+
+                ' 400 elevation points from -3 degrees, with none at 20: each cut takes them all.
+                Dim Elevation = Path.Combine(Output, "EXPORTELPATT.EL")
+                Dim Good = File.ReadAllBytes(Elevation)
+                Try
+                    File.WriteAllLines(Elevation, File.ReadAllLines(Elevation).Take(3).Concat(
+                                       Enumerable.Range(-1, 401).Select(Function(k) (k / 20 - 3) & ",0.5")))
+                    FileRoutines.Load_ElPatt()
+                    FileRoutines.Save_EDX()
+                Finally
+                    File.WriteAllBytes(Elevation, Good)
+                    FileRoutines.Load_ElPatt()
+                End Try
+                Dim EDX = Lines("floor.pat")
+                Assert.Equal("2,400", EDX(362))
+                Assert.Equal({"3,0.5", "-16.95,0.5"}, {EDX(364), EDX.Last()})
+                Assert.Equal(363 + 2 * 401, EDX.Length)
             End Sub)
     End Sub
 End Class
