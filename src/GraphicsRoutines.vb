@@ -235,7 +235,10 @@ Module GraphicsRoutines
 
         ' The logo is always drawn at the page origin, 295 by 88.
         m = New System.IO.MemoryStream(My.Resources.LogoEMF)
-        e.Graphics.DrawImage(Image.FromStream(m), 0, 0, 295, 88)
+        Using Logo As Image = Image.FromStream(m)
+            e.Graphics.DrawImage(Logo, 0, 0, 295, 88)
+        End Using
+        m.Dispose()
 
         DetailXoffset = 500
         Xoffset = 400
@@ -293,6 +296,7 @@ Module GraphicsRoutines
         With XYPos
             e.Graphics.DrawString(Text, strFont, Brushes.Black, New RectangleF(XYPos, SizeF))
         End With
+        strFont.Dispose()
         ' Advances by the text height plus half the font size, rounded to a whole unit.
         YOffset = YOffset + CInt(SizeF.Height + (FontSize / 2))
     End Sub
@@ -313,6 +317,7 @@ Module GraphicsRoutines
 
         Size = e.Graphics.MeasureString(Text, strFont)
         e.Graphics.DrawString(Text.Trim, strFont, Brushes.Black, Xoffset, YOffset)
+        strFont.Dispose()
         If IncrementYOffset Then
             YOffset = YOffset + 20
         End If
@@ -374,6 +379,8 @@ Module GraphicsRoutines
         For i = 0 To strColumnText.Length - 1
             e.Graphics.DrawString(strColumnText(i), strFont, Brushes.Black, New RectangleF(i * ColumnSpacing, iYPos, ColumnSpacing, e.Graphics.MeasureString(strColumnText(i), strFont).Height), strF)
         Next
+        strFont.Dispose()
+        strF.Dispose()
         iYPos = iYPos + 20
 
     End Sub

@@ -114,7 +114,7 @@ Friend Class frmExport
 		EndPos = CShort((max - MinAng) / MinInc)
 		
 		'look back from the start of the range for the first non-level slope
-		i = StartPos + 1
+		i = StartPos
 		Do Until SLOPE <> 0 Or i = 0
 			SLOPE = Math.Sign(RField(i) - RField(i - 1))
 			i = i - 1
