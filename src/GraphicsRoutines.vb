@@ -1,9 +1,5 @@
 Imports System.Drawing
-Imports System.Drawing.Drawing2D
 Imports System.Math
-Imports System.Drawing.Drawing2D.Matrix
-Imports System.Drawing.Printing
-Imports System.Runtime.InteropServices
 
 Module GraphicsRoutines
 
@@ -293,9 +289,7 @@ Module GraphicsRoutines
         ' For example, width 650 and text 200 wide gives x = 225.
         Xoffset = CSng((e.MarginBounds.Width / 2) - (SizeF.Width / 2))
         XYPos = New PointF(Xoffset, YOffset)
-        With XYPos
-            e.Graphics.DrawString(Text, strFont, Brushes.Black, New RectangleF(XYPos, SizeF))
-        End With
+        e.Graphics.DrawString(Text, strFont, Brushes.Black, New RectangleF(XYPos, SizeF))
         strFont.Dispose()
         ' Advances by the text height plus half the font size, rounded to a whole unit.
         YOffset = YOffset + CInt(SizeF.Height + (FontSize / 2))
@@ -331,27 +325,27 @@ Module GraphicsRoutines
     ''' with decimals.
     ''' </summary>
     Function Freq2Ch(ByRef Freq As Double) As String
-        Dim intTempChannel As Double
+        Dim Channel As Double
         Select Case Freq
             Case 473 To 959
-                intTempChannel = 14 + (Freq - 473) / 6
+                Channel = 14 + (Freq - 473) / 6
 
             Case 177 To 473
-                intTempChannel = 7 + ((Freq - 177) / 6)
+                Channel = 7 + ((Freq - 177) / 6)
 
             Case 88.1 To 107.9
-                intTempChannel = (Freq - 87.9) / 0.2 + 200
+                Channel = (Freq - 87.9) / 0.2 + 200
 
             Case 82 To 88
-                intTempChannel = 6
+                Channel = 6
 
             Case 76 To 82
-                intTempChannel = 5
+                Channel = 5
 
             Case 47 To 59
-                intTempChannel = 2 + (Freq - 47) / 6
+                Channel = 2 + (Freq - 47) / 6
         End Select
-        Freq2Ch = CStr(intTempChannel)
+        Freq2Ch = CStr(Channel)
     End Function
 
     ''' <summary>
