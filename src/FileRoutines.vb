@@ -1,6 +1,6 @@
 ''' <summary>
 ''' These routines read module state that Load_ElPatt sets: ELang, Elmagfld, Elgain, ElDrawingnum,
-''' xm3, x11, xZero and ElNumPnts. Load_ElPatt has to run before any Save_ routine, or the exports
+''' xm3, x20, xZero and ElNumPnts. Load_ElPatt has to run before any Save_ routine, or the exports
 ''' use whatever an earlier load left behind.
 ''' </summary>
 Module FileRoutines
@@ -10,7 +10,7 @@ Module FileRoutines
     '  Pattern files.
     '***********************************************************************************************
 
-#Region "Color Map Routines"
+#Region "Pattern Data"
 
 
     '***********************************************************************************************
@@ -48,7 +48,7 @@ Module FileRoutines
 
     Private Elgain As Double
     Private ElDrawingnum As String
-    Private x11 As Integer
+    Private x20 As Integer
     Private xm3 As Integer
     Private xZero As Integer
     Private ElNumPnts As Integer
@@ -72,7 +72,7 @@ Module FileRoutines
         'load current elevation pattern for export
         '*************************************************************************************
         Dim ReadStr As String
-        Dim temp As String = ""
+        Dim GainStr As String = ""
         Dim i As Integer
 
         On Error GoTo HandleError
@@ -83,7 +83,7 @@ Module FileRoutines
         ' header fields, only the second (gain) and the sixth (drawing number) are kept.
         ReadStr = LineInput(2)
         Input(2, ReadStr)
-        Input(2, temp)
+        Input(2, GainStr)
         Input(2, ReadStr)
         Input(2, ReadStr)
         Input(2, ReadStr)
@@ -94,7 +94,7 @@ Module FileRoutines
 
         i = -1
         xm3 = 0
-        x11 = 0
+        x20 = 0
 
         Do While Not EOF(2)
             i = i + 1
@@ -105,7 +105,7 @@ Module FileRoutines
             ' These are exact Double matches, so the -3, 20 and 0 degree points are found only
             ' when the file holds exactly those angles.
             If ELang(i) = -3 Then xm3 = i
-            If ELang(i) = 20 Then x11 = i
+            If ELang(i) = 20 Then x20 = i
             ' xZero is not reset before the loop. If there is no 0 degree point, it keeps the
             ' index from an earlier load, or 0 on the first load.
             If ELang(i) = 0 Then xZero = i
@@ -117,11 +117,11 @@ Module FileRoutines
         ' range then starts at index 1.
         If xm3 = 0 Then xm3 = 1
         ' If 20 is not found, the export range runs to the last point read.
-        If x11 = 0 Then x11 = i
+        If x20 = 0 Then x20 = i
 
         ' The stored gain is half of the second header field. For example, 8.0 in the file gives
         ' 4.0.
-        Elgain = Val(temp) / 2
+        Elgain = Val(GainStr) / 2
 
         ElDrawingnum = UCase(Trim(ElDrawingnum))
         ' ElNumPnts is the index of the last point, one less than the count. An empty data section
@@ -147,18 +147,18 @@ HandleError:
         '*************************************************************************************
         Dim ampfld() As Double
         Dim ang() As Double
-        Dim temp As String
+        Dim PattName As String
         Dim i As Integer
-        Dim a As Double
+        Dim PattGain As Double
         Dim j As Integer
         ' This local hides the module-level ElNumPnts. Here it counts only the points copied from
-        ' xm3 to x11, while Save_RadioSoft uses the module-level value.
+        ' xm3 to x20, while Save_RadioSoft uses the module-level value.
         Dim ElNumPnts As Integer
 
-        ' Copies are 1-based, and index 0 stays unused. xm3 is at least 1, so x11 places hold them.
-        ReDim ang(x11), ampfld(x11)
+        ' Copies are 1-based, and index 0 stays unused. xm3 is at least 1, so x20 places hold them.
+        ReDim ang(x20), ampfld(x20)
         i = 0
-        For j = xm3 To x11
+        For j = xm3 To x20
             i = i + 1
             ang(i) = ELang(j)
             ampfld(i) = Elmagfld(j)
@@ -171,18 +171,18 @@ HandleError:
 
             ' Pattern gain in dB. For example, HGain 1.5 and Elgain 4 give 10*log10(6), which is
             ' 7.78.
-            a = 10 * Math.Log10(CSng(HGain * Elgain))
+            PattGain = 10 * Math.Log10(CSng(HGain * Elgain))
 
             'output the name of the pattern first
-            temp = "H Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
+            PattName = "H Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
             ' The pattern name is cut to 20 characters.
-            If Len(temp) > 20 Then temp = Left(temp, 20)
+            If Len(PattName) > 20 Then PattName = Left(PattName, 20)
 
             'above is true for both sides, so first open the file for writing
             FileOpen(1, ExportHFilename, OpenMode.Output)
 
             'start EDX output routines
-            PrintLine(1, "'" & temp & "'," & a.ToString("0.00") & "," & 1)
+            PrintLine(1, "'" & PattName & "'," & PattGain.ToString("0.00") & "," & 1)
 
             'generate file header
             For j = 0 To 359 'the number of azimuth points in a looped azimuth pattern
@@ -220,17 +220,17 @@ HandleError:
         If frmExport.rbBoth.Checked = True Or frmExport.rbVerticalOnly.Checked = True Then
 
             'now calculate the vertical polarization pattern
-            a = 10 * Math.Log10(CSng(VGain * Elgain))
+            PattGain = 10 * Math.Log10(CSng(VGain * Elgain))
 
             'output the name of the pattern first
-            temp = "V Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
-            If Len(temp) > 20 Then temp = Left(temp, 20)
+            PattName = "V Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
+            If Len(PattName) > 20 Then PattName = Left(PattName, 20)
 
             'above is true for both sides, so first open the file for writing
             FileOpen(1, ExportVFileName, OpenMode.Output)
 
             'start EDX output routines
-            PrintLine(1, "'" & temp & "'," & a.ToString("0.00") & "," & 1)
+            PrintLine(1, "'" & PattName & "'," & PattGain.ToString("0.00") & "," & 1)
 
             'generate file header
             For j = 0 To 359 'the number of azimuth points in a looped azimuth pattern
@@ -275,9 +275,9 @@ HandleError:
         'save azimuth pattern in RadioSoft PT2 ASCII format
         '*************************************************************************************
         Dim HField As String    'field magnitude in mV/m
-        Dim VField As String    'field magnitude in mV/m
-        Dim n As String
-        Dim temp As String
+        Dim VertLabel As String 'elevation angle in hundredths of a degree
+        Dim ModelName As String
+        Dim HorzLabel As String
         Dim PattGain As Double
         Dim Gain As String
         Dim ERP As Double
@@ -285,7 +285,7 @@ HandleError:
         Dim j As Integer
         Dim Radials As Integer
         Dim radials_str As String
-        Dim i As Double
+        Dim Field As Double
         Dim az As Integer
 
         az = 0
@@ -295,16 +295,16 @@ HandleError:
         If frmExport.rbBoth.Checked = True Or frmExport.rbHorizontalOnly.Checked = True Then
 
             'on the first pass, we will be exporting the horizontal polarization, Now.
-            n = "H Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
+            ModelName = "H Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
             ' The model name is cut to 29 characters.
-            If Len(n) > 29 Then n = Left(n, 29)
+            If Len(ModelName) > 29 Then ModelName = Left(ModelName, 29)
 
             PattGain = 10 * Math.Log10(CSng(HGain * Elgain))
             ' For example, 7.781513 dB is written as "7.781513".
             Gain = PattGain.ToString("##.000000")
 
             ' ERP holds the frequency here and is reused for other values below.
-            ERP = CDbl(Val(frmMain.cbFreq.Text))
+            ERP = Val(frmMain.cbFreq.Text)
             Freq = ERP.ToString("####.000000")
             ' Reversing, padding at the end until the length is 11, then reversing back
             ' right-justifies the value in 11 characters. For example, "98.100000" becomes "
@@ -327,7 +327,7 @@ HandleError:
             'start RadioSoft output routines
 
             PrintLine(1, "RadioSoft ComStudy 2.0 .PT2 File. (c) Mountain Tower, Ltd. All Rights Reserved!")
-            PrintLine(1, "MODEL: " & n)
+            PrintLine(1, "MODEL: " & ModelName)
             PrintLine(1, "GAIN:    " & Gain)
             PrintLine(1, "FREQ:  " & Freq)
             PrintLine(1, "RADIALS: " & radials_str)
@@ -339,23 +339,23 @@ HandleError:
             'generate file header
             For j = 0 To 359 'the number of degrees in a full, looped pattern (azimuth pattern)
                 'create LABEL
-                temp = Str(j) & "00"
+                HorzLabel = Str(j) & "00"
 
                 'reverse the string so that the LEFT$ function will left justify the number
-                temp = StrReverse(temp)
+                HorzLabel = StrReverse(HorzLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(temp) > 5 Then Exit Do
-                    temp = temp & " "
+                    If Len(HorzLabel) > 5 Then Exit Do
+                    HorzLabel = HorzLabel & " "
                 Loop
 
                 'restore correct direction
-                temp = StrReverse(temp)
+                HorzLabel = StrReverse(HorzLabel)
 
                 'calculate vertical component for file label
-                i = ExportHpolArray(j) * Elmagfld(xZero)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = ExportHpolArray(j) * Elmagfld(xZero)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -364,20 +364,20 @@ HandleError:
                 Loop
                 HField = StrReverse(HField)
 
-                PrintLine(1, "HORZ: " & temp & "   VERT:      0   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT:      0   FIELD:" & HField)
             Next j
 
             'create the label for the elevation positions in the file
-            temp = Str(az) & "00"
+            HorzLabel = Str(az) & "00"
             'reverse the string so that the LEFT$ function will left justify the number
-            temp = StrReverse(temp)
+            HorzLabel = StrReverse(HorzLabel)
             'left justify to create PT2 file header
             Do
-                If Len(temp) > 5 Then Exit Do
-                temp = temp & " "
+                If Len(HorzLabel) > 5 Then Exit Do
+                HorzLabel = HorzLabel & " "
             Loop
             'restore correct direction
-            temp = StrReverse(temp)
+            HorzLabel = StrReverse(HorzLabel)
 
             'write the half of the elevation pattern that is from angle 0 to angle -180
             'only the first ten degrees of this section will be used.
@@ -386,21 +386,21 @@ HandleError:
                 ERP = Math.Abs(ELang(j) * 10)
                 ' The label is the angle in hundredths of a degree. For example, -9.9 gives 99,
                 ' then "990".
-                VField = ERP.ToString("#####0") & "0"
+                VertLabel = ERP.ToString("#####0") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportHpolArray(0)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportHpolArray(0)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -410,7 +410,7 @@ HandleError:
                 HField = StrReverse(HField)
 
 
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'write the half of the elevation pattern that is from angle 0 to angle 180
@@ -419,21 +419,21 @@ HandleError:
                 ERP = (ELang(j) + 180) * 10
                 ' "###000" forces at least three digits. For example, 0 degrees gives 1800 and
                 ' then "18000".
-                VField = ERP.ToString("###000") & "0"
+                VertLabel = ERP.ToString("###000") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportHpolArray(180)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportHpolArray(180)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -441,7 +441,7 @@ HandleError:
                     HField = HField & " "
                 Loop
                 HField = StrReverse(HField)
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'write the rest of the elevation pattern for the second half
@@ -450,21 +450,21 @@ HandleError:
                 'create LABEL
                 ERP = (360 - ELang(j)) * 10
                 ' For example, 10 degrees gives (360 - 10) * 10 = 3500, written as "35000".
-                VField = ERP.ToString("###000") & "0"
+                VertLabel = ERP.ToString("###000") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportHpolArray(0)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportHpolArray(0)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -474,7 +474,7 @@ HandleError:
                 HField = StrReverse(HField)
 
                 'finally, write the vertical lines to the file.
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'close dialog file
@@ -482,13 +482,13 @@ HandleError:
         End If
 
         If frmExport.rbBoth.Checked = True Or frmExport.rbVerticalOnly.Checked = True Then
-            n = "V Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
-            If Len(n) > 29 Then n = Left(n, 29)
+            ModelName = "V Pol. " & frmMain.cbAntennaType.Text & " " & ElDrawingnum
+            If Len(ModelName) > 29 Then ModelName = Left(ModelName, 29)
 
             PattGain = 10 * Math.Log10(CSng(VGain * Elgain))
             Gain = PattGain.ToString("##.000000")
 
-            ERP = CDbl(Val(frmMain.cbFreq.Text))
+            ERP = Val(frmMain.cbFreq.Text)
             Freq = ERP.ToString("####.000000")
             Freq = StrReverse(Freq)
             Do
@@ -506,7 +506,7 @@ HandleError:
             'start RadioSoft output routines
 
             PrintLine(1, "RadioSoft ComStudy 2.0 .PT2 File. (c) Mountain Tower, Ltd. All Rights Reserved!")
-            PrintLine(1, "MODEL: " & n)
+            PrintLine(1, "MODEL: " & ModelName)
             PrintLine(1, "GAIN:    " & Gain)
             PrintLine(1, "FREQ:  " & Freq)
             PrintLine(1, "RADIALS: " & radials_str)
@@ -517,23 +517,23 @@ HandleError:
             'generate file header
             For j = 0 To 359 'the number of degrees in a full, looped pattern (azimuth pattern)
                 'create LABEL
-                temp = Str(j) & "00"
+                HorzLabel = Str(j) & "00"
 
                 'reverse the string so that the LEFT$ function will left justify the number
-                temp = StrReverse(temp)
+                HorzLabel = StrReverse(HorzLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(temp) > 5 Then Exit Do
-                    temp = temp & " "
+                    If Len(HorzLabel) > 5 Then Exit Do
+                    HorzLabel = HorzLabel & " "
                 Loop
 
                 'restore correct direction
-                temp = StrReverse(temp)
+                HorzLabel = StrReverse(HorzLabel)
 
                 'calculate vertical component for file label
-                i = ExportVpolArray(j) * Elmagfld(xZero)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = ExportVpolArray(j) * Elmagfld(xZero)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -542,41 +542,41 @@ HandleError:
                 Loop
                 HField = StrReverse(HField)
 
-                PrintLine(1, "HORZ: " & temp & "   VERT:      0   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT:      0   FIELD:" & HField)
             Next j
 
             'create the label for the elevation positions in the file
-            temp = Str(az) & "00"
+            HorzLabel = Str(az) & "00"
             'reverse the string so that the LEFT$ function will left justify the number
-            temp = StrReverse(temp)
+            HorzLabel = StrReverse(HorzLabel)
             'left justify to create PT2 file header
             Do
-                If Len(temp) > 5 Then Exit Do
-                temp = temp & " "
+                If Len(HorzLabel) > 5 Then Exit Do
+                HorzLabel = HorzLabel & " "
             Loop
             'restore correct direction
-            temp = StrReverse(temp)
+            HorzLabel = StrReverse(HorzLabel)
 
             'write the half of the elevation pattern that is from angle 0 to angle -180
             'only the first ten degrees of this section will be used.
             For j = 99 To 0 Step -1
                 'create LABEL
                 ERP = Math.Abs(ELang(j) * 10)
-                VField = ERP.ToString("#####0") & "0"
+                VertLabel = ERP.ToString("#####0") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportVpolArray(0)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportVpolArray(0)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -586,28 +586,28 @@ HandleError:
                 HField = StrReverse(HField)
 
 
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'write the half of the elevation pattern that is from angle 0 to angle 180
             For j = 0 To ElNumPnts - 1
                 'create LABEL
                 ERP = (ELang(j) + 180) * 10
-                VField = ERP.ToString("###000") & "0"
+                VertLabel = ERP.ToString("###000") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportVpolArray(180)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportVpolArray(180)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -615,7 +615,7 @@ HandleError:
                     HField = HField & " "
                 Loop
                 HField = StrReverse(HField)
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'write the rest of the elevation pattern for the second half
@@ -623,21 +623,21 @@ HandleError:
             For j = ElNumPnts To 101 Step -1
                 'create LABEL
                 ERP = (360 - ELang(j)) * 10
-                VField = ERP.ToString("###000") & "0"
+                VertLabel = ERP.ToString("###000") & "0"
                 'reverse the string so that the LEFT$ function will left justify the number
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
                 'left justify to create PT2 file header
                 Do
-                    If Len(VField) > 5 Then Exit Do
-                    VField = VField & " "
+                    If Len(VertLabel) > 5 Then Exit Do
+                    VertLabel = VertLabel & " "
                 Loop
                 'restore correct direction
-                VField = StrReverse(VField)
+                VertLabel = StrReverse(VertLabel)
 
                 'calculate vertical component for the first part of the file label
-                i = Elmagfld(j) * ExportVpolArray(0)
-                If i < 1 / 1000 Then i = 1 / 1000
-                ERP = i * 1000
+                Field = Elmagfld(j) * ExportVpolArray(0)
+                If Field < 1 / 1000 Then Field = 1 / 1000
+                ERP = Field * 1000
                 HField = ERP.ToString("###0")
                 HField = StrReverse(HField)
                 Do
@@ -647,7 +647,7 @@ HandleError:
                 HField = StrReverse(HField)
 
                 'finally, write the vertical lines to the file.
-                PrintLine(1, "HORZ: " & temp & "   VERT: " & VField & "   FIELD:" & HField)
+                PrintLine(1, "HORZ: " & HorzLabel & "   VERT: " & VertLabel & "   FIELD:" & HField)
             Next j
 
             'close dialog file
@@ -675,7 +675,6 @@ HandleError:
         '*************************************************************************************
 
         Dim n As Integer
-        Dim azp(360) As Single
 
         On Error GoTo HandleError
 
