@@ -124,7 +124,7 @@ Partial Friend Class frmMain
 	''' </summary>
 	Public Sub Load_Patterns()
 
-		Dim tempfolder As String
+		Dim BaseName As String
 		Dim AddItem As Boolean
 		Dim tempstr As String
 
@@ -152,23 +152,23 @@ Partial Friend Class frmMain
 		If GraphicsRoutines.IsaPoleMount Or TowerSizeSelected Then
             Dim colFiles As String() = System.IO.Directory.GetFiles(CurrentPatternFolder)
 			If colFiles.Length > 0 Then
-				For Each TempFile As String In CType(colFiles, String())
+				For Each TempFile As String In colFiles
 					TempFile = System.IO.Path.GetFileName(TempFile)
 					' Remove the extension
-					tempfolder = Mid(TempFile, 1, Len(TempFile) - 4)
+					BaseName = Mid(TempFile, 1, Len(TempFile) - 4)
 
 					' Does the item already exist?
 					AddItem = True
 					' The match ignores case and surrounding spaces, so each base name is listed
 					' only once.
 					For Each tempstr In lbPatterns.Items
-						If UCase(Trim(tempstr)) = UCase(Trim(tempfolder)) Then
+						If UCase(Trim(tempstr)) = UCase(Trim(BaseName)) Then
 							AddItem = False
 						End If
 					Next tempstr
 
 					If AddItem Then
-						lbPatterns.Items.Add(tempfolder)
+						lbPatterns.Items.Add(BaseName)
 					End If
 
 				Next TempFile
@@ -207,7 +207,7 @@ Partial Friend Class frmMain
 			CurrentMountStyleFolder = CurrentFreqFolder & "\" & cbMountStyle.Text
             Dim colFiles() As String = System.IO.Directory.GetDirectories(CurrentMountStyleFolder)
 			If colFiles.Length > 0 Then
-				For Each TempDir As String In CType(colFiles, String())
+				For Each TempDir As String In colFiles
 					tempfolder = System.IO.Path.GetFileName(TempDir)
 					cbTowerSize.Items.Add(tempfolder)
 				Next TempDir
@@ -277,12 +277,12 @@ Partial Friend Class frmMain
 		' be used in graphics routines
 
 		Dim Angle As Integer
-		Dim Vmax As Double
-		Dim Hmax As Double
+		Dim VScale As Double
+		Dim HScale As Double
 		Dim MaxVpol As Double
 		Dim MaxHpol As Double
-		Dim SqrtVGain As Double
-		Dim SqrtHGain As Double
+		Dim InvSqrtVGain As Double
+		Dim InvSqrtHGain As Double
 
 		' First find maximum RF amplitude along each axis
        
@@ -300,12 +300,12 @@ Partial Friend Class frmMain
         Next Angle
 
 		' Find the expected peak field based on the gain
-        SqrtHGain = 1.0 / System.Math.Sqrt(HGain)
-        SqrtVGain = 1.0 / System.Math.Sqrt(VGain)
+        InvSqrtHGain = 1.0 / System.Math.Sqrt(HGain)
+        InvSqrtVGain = 1.0 / System.Math.Sqrt(VGain)
 
-        ' Works out to sqrt(gain) / peak, because Sqrt?Gain already holds 1 / sqrt(gain).
-        Vmax = 1.0 / (MaxVpol * SqrtVGain)
-        Hmax = 1.0 / (MaxHpol * SqrtHGain)
+        ' Works out to sqrt(gain) / peak, because InvSqrt?Gain holds 1 / sqrt(gain).
+        VScale = 1.0 / (MaxVpol * InvSqrtVGain)
+        HScale = 1.0 / (MaxHpol * InvSqrtHGain)
 
 
 		' Fill the RF and dB arrays with relative rf values
@@ -315,18 +315,18 @@ Partial Friend Class frmMain
 
 			' Renormalize and take the dB value
 
-			HpolArray(Angle, 0) = HpolArray(Angle, 0) * Hmax
+			HpolArray(Angle, 0) = HpolArray(Angle, 0) * HScale
 			' A zero sample gives Log10(0), which is negative infinity in the dB column.
 			HpolArray(Angle, 1) = 20 * System.Math.Log10(HpolArray(Angle, 0))
 
-			VpolArray(Angle, 0) = VpolArray(Angle, 0) * Vmax
+			VpolArray(Angle, 0) = VpolArray(Angle, 0) * VScale
 			VpolArray(Angle, 1) = 20 * System.Math.Log10(VpolArray(Angle, 0))
 
 		Next Angle
 
         ' The larger of the two scaled peaks, sqrt(HGain) or sqrt(VGain), so both polarizations
         ' share one plot scale.
-        MaxRF = System.Math.Max(Hmax * MaxHpol, Vmax * MaxVpol)
+        MaxRF = System.Math.Max(HScale * MaxHpol, VScale * MaxVpol)
 
 	End Sub
 
@@ -435,7 +435,7 @@ Partial Friend Class frmMain
     End Sub
 
     
-	Private Sub CmbAntennaType_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAntennaType.SelectedIndexChanged
+	Private Sub cbAntennaType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbAntennaType.SelectedIndexChanged
 		If Trim(cbAntennaType.Text) <> "" Then
 			AntennaTypeSelected = True
             Call Show_description(Trim(UCase(cbAntennaType.Text)))
@@ -452,7 +452,7 @@ Partial Friend Class frmMain
 
 	End Sub
 
-	Private Sub cmbFreq_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbFreq.SelectedIndexChanged
+	Private Sub cbFreq_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbFreq.SelectedIndexChanged
 		FreqSelected = (Trim(cbFreq.Text) <> "")
 
 		Load_MountStyle()
@@ -521,7 +521,7 @@ Partial Friend Class frmMain
             Dim MountStyleChoices() As String = System.IO.Directory.GetDirectories(CurrentFreqFolder)
 
             If MountStyleChoices.Length > 0 Then
-                For Each TempMount As String In CType(MountStyleChoices, String())
+                For Each TempMount As String In MountStyleChoices
                     Dim tempFolder As String
                     tempFolder = System.IO.Path.GetFileName(TempMount)
                     cbMountStyle.Items.Add(tempFolder)
@@ -570,7 +570,7 @@ Partial Friend Class frmMain
 
     End Function
 
-    Private Sub CmbMountStyle_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbMountStyle.SelectedIndexChanged
+    Private Sub cbMountStyle_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbMountStyle.SelectedIndexChanged
         ' Any mount style whose name contains "POLE", in any case, is treated as a pole mount.
         IsaPoleMount = InStr(1, UCase(cbMountStyle.Text), "POLE") <> 0
         cbTowerSize.Enabled = Not IsaPoleMount
@@ -585,7 +585,7 @@ Partial Friend Class frmMain
         pnlPattern.Invalidate()
     End Sub
 
-	Private Sub CmbTowerSize_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbTowerSize.SelectedIndexChanged
+	Private Sub cbTowerSize_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbTowerSize.SelectedIndexChanged
 
 		TowerSizeSelected = (Trim(cbTowerSize.Text) <> "")
 
@@ -662,7 +662,7 @@ Partial Friend Class frmMain
 
             Dim tempfolder As String
 
-            For Each BaseDir In CType(colFiles, String())
+            For Each BaseDir In colFiles
                 tempfolder = System.IO.Path.GetFileName(BaseDir)
                 cbAntennaType.Items.Add(tempfolder)
             Next BaseDir
@@ -701,7 +701,7 @@ Partial Friend Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub LstPatterns_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lbPatterns.SelectedIndexChanged
+    Private Sub lbPatterns_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lbPatterns.SelectedIndexChanged
 
 		If Not (lbPatterns.SelectedItem Is Nothing) Then
 			Plot_Patterns()
@@ -753,7 +753,7 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Private Sub PicPattern_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles pnlPattern.Paint
+    Private Sub pnlPattern_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles pnlPattern.Paint
 
         ' With no pattern, the panel is left as is, so the description and disclaimer group boxes
         ' show through.
