@@ -30,7 +30,7 @@ Partial Class frmExport
 	Public WithEvents lblDegrees2 As System.Windows.Forms.Label
 	Public WithEvents lblIncrement As System.Windows.Forms.Label
 	Public WithEvents gbRange1 As System.Windows.Forms.GroupBox
-	Public WithEvents txtRange2Inccrement As System.Windows.Forms.TextBox
+	Public WithEvents txtRange2Increment As System.Windows.Forms.TextBox
 	Public WithEvents txtRange2Min As System.Windows.Forms.TextBox
 	Public WithEvents txtRange2Max As System.Windows.Forms.TextBox
 	Public WithEvents lblIncrement2 As System.Windows.Forms.Label
@@ -77,7 +77,7 @@ Partial Class frmExport
 		Me.lblIncrement = New System.Windows.Forms.Label
 		Me.cbIncludeMaxMin = New System.Windows.Forms.CheckBox
 		Me.gbRange2 = New System.Windows.Forms.GroupBox
-		Me.txtRange2Inccrement = New System.Windows.Forms.TextBox
+		Me.txtRange2Increment = New System.Windows.Forms.TextBox
 		Me.txtRange2Min = New System.Windows.Forms.TextBox
 		Me.txtRange2Max = New System.Windows.Forms.TextBox
 		Me.lblIncrement2 = New System.Windows.Forms.Label
@@ -336,7 +336,7 @@ Partial Class frmExport
 		'
 		'gbRange2
 		'
-		Me.gbRange2.Controls.Add(Me.txtRange2Inccrement)
+		Me.gbRange2.Controls.Add(Me.txtRange2Increment)
 		Me.gbRange2.Controls.Add(Me.txtRange2Min)
 		Me.gbRange2.Controls.Add(Me.txtRange2Max)
 		Me.gbRange2.Controls.Add(Me.lblIncrement2)
@@ -352,13 +352,13 @@ Partial Class frmExport
 		Me.gbRange2.TabStop = False
 		Me.gbRange2.Text = "Range 2"
 		'
-		'txtRange2Inccrement
+		'txtRange2Increment
 		'
-		Me.txtRange2Inccrement.Location = New System.Drawing.Point(80, 52)
-		Me.txtRange2Inccrement.MaxLength = 0
-		Me.txtRange2Inccrement.Name = "txtRange2Inccrement"
-		Me.txtRange2Inccrement.Size = New System.Drawing.Size(65, 20)
-		Me.txtRange2Inccrement.TabIndex = 0
+		Me.txtRange2Increment.Location = New System.Drawing.Point(80, 52)
+		Me.txtRange2Increment.MaxLength = 0
+		Me.txtRange2Increment.Name = "txtRange2Increment"
+		Me.txtRange2Increment.Size = New System.Drawing.Size(65, 20)
+		Me.txtRange2Increment.TabIndex = 0
 		'
 		'txtRange2Min
 		'

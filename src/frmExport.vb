@@ -9,12 +9,9 @@ Friend Class frmExport
 	Private R1MaxAng As Double
 	Private R2MinAng As Double
 	Private R2Inc As Double
-	Const NumOrig As Integer = 359
 	Const MinAng As Integer = 0
 	Const MaxAng As Integer = 359
 	Const MinInc As Integer = 1
-	Const gr As Integer = &H8000000F
-	Const wh As Integer = &H80000005
 	Const fmpvHeightNotCustom As Integer = 251
 	Const fmpvHeightCustom As Integer = 415
 	
@@ -23,8 +20,8 @@ Friend Class frmExport
 	''' renormalize box is checked.
 	''' </summary>
 	Sub Renormalize_Export()
-		Dim HmaxInt As Double
-		Dim VMaxint As Double
+		Dim HMax As Double
+		Dim VMax As Double
 		Dim renormalizeH As Double
 		Dim renormalizeV As Double
 		Dim j As Integer
@@ -33,14 +30,14 @@ Friend Class frmExport
 		'find the maximums
 		If cbRenormalize.CheckState = System.Windows.Forms.CheckState.Checked Then
 			For j = 0 To 360
-				If VpolArray(j, 0) > VMaxint Then VMaxint = VpolArray(j, 0)
-				If HpolArray(j, 0) > HmaxInt Then HmaxInt = HpolArray(j, 0)
+				If VpolArray(j, 0) > VMax Then VMax = VpolArray(j, 0)
+				If HpolArray(j, 0) > HMax Then HMax = HpolArray(j, 0)
 			Next j
 		
 			' Each polarization is scaled by its own peak, so both reach 1.0. For example, a peak
 			' of 0.8 gives a factor of 1.25.
-			renormalizeH = 1 / HmaxInt
-			renormalizeV = 1 / VMaxint
+			renormalizeH = 1 / HMax
+			renormalizeV = 1 / VMax
 		
 			For i = 0 To 360
 				ExportHpolArray(i) = HpolArray(i, 0) * renormalizeH
@@ -61,7 +58,7 @@ Friend Class frmExport
 		R1Inc = Val(txtRange1Increment.Text)
 		R2MinAng = Val(txtRange2Min.Text)
 		R2MaxAng = Val(txtRange2Max.Text)
-		R2Inc = Val(txtRange2Inccrement.Text)
+		R2Inc = Val(txtRange2Increment.Text)
 		
 		' Range 1 is always checked. Its start must be below its end, and both must lie within 0
 		' to 359.
@@ -209,35 +206,34 @@ Friend Class frmExport
 		Dim R2M As Integer
 		Dim R1M_MinMax As Integer
 		Dim R2M_MinMax As Integer
-		Dim maxAngle As Double
+		Dim NextAngle As Double
 		Dim FieldValue As Double
-		Dim minA As Double
-		Dim v1anlg() As Double
+		Dim Steps As Double
+		Dim RField() As Double
 		Dim AngleMiscList() As Double
 		Dim FLDMiscList() As Double
 		Dim filename As String
-		Dim EliminateMaxMin As Boolean
+		Dim IncludeMaxMin As Boolean
 		Dim SpecifyTwoRanges As Boolean
 		
 		ReDim FLDMiscList(0)
 		FLDMiscList(0) = 0
-		ReDim v1anlg(360)
+		ReDim RField(360)
 		
-		' EliminateMaxMin is True when maxima and minima are to be included.
-		If cbIncludeMaxMin.CheckState = System.Windows.Forms.CheckState.Checked Then EliminateMaxMin = True Else EliminateMaxMin = False
+		If cbIncludeMaxMin.CheckState = System.Windows.Forms.CheckState.Checked Then IncludeMaxMin = True Else IncludeMaxMin = False
 		If cbSpecifyTwoRanges.CheckState = System.Windows.Forms.CheckState.Checked Then SpecifyTwoRanges = True Else SpecifyTwoRanges = False
 		
-		minA = CDec(R1MaxAng - R1MinAng)
-		minA = minA / R1Inc
+		Steps = CDec(R1MaxAng - R1MinAng)
+		Steps = Steps / R1Inc
 		' R1M is the index of the last Range 1 sample. It is reused unchanged for the vertical
 		' file.
-		R1M = Int(minA)
+		R1M = Int(Steps)
 		ReDim AngleMiscList(0)
 		AngleMiscList(0) = 0
 		
 		If rbBoth.Checked Or rbHorizontalOnly.Checked Then
 			For i = 0 To 360
-				v1anlg(i) = ExportHpolArray(i)
+				RField(i) = ExportHpolArray(i)
 			Next 
 			
 			filename = ExportHFilename
@@ -245,15 +241,15 @@ Friend Class frmExport
 			' The arrays hold R1M + 1 samples plus one slot for the 9999 end mark.
 			ReDim R1F(R1M + 1)
 			ReDim R1A(R1M + 1)
-			Do_Array(v1anlg, R1MaxAng, R1MinAng, R1Inc, R1A, R1F)
+			Do_Array(RField, R1MaxAng, R1MinAng, R1Inc, R1A, R1F)
 			
 			If SpecifyTwoRanges Then
-				minA = CDec(R2MaxAng - R2MinAng)
-				minA = minA / R2Inc
-				R2M = Int(minA)
+				Steps = CDec(R2MaxAng - R2MinAng)
+				Steps = Steps / R2Inc
+				R2M = Int(Steps)
 				ReDim R2F(R2M + 1)
 				ReDim R2A(R2M + 1)
-				Do_Array(v1anlg, R2MaxAng, R2MinAng, R2Inc, R2A, R2F)
+				Do_Array(RField, R2MaxAng, R2MinAng, R2Inc, R2A, R2F)
 			Else
 				' With no second range the count is -1, so index 0 holds the 9999 end mark and the
 				' merge skips this list.
@@ -262,22 +258,22 @@ Friend Class frmExport
 				ReDim R2A(1)
 			End If
 			
-			If EliminateMaxMin = True Then
+			If IncludeMaxMin = True Then
 				' The max/min search steps one degree at a time, so its list is sized on the full
 				' span rather than on the increment.
-				minA = CDec(R1MaxAng - R1MinAng)
-				minA = minA / 1
-				R1M_MinMax = Int(minA)
+				Steps = CDec(R1MaxAng - R1MinAng)
+				Steps = Steps / MinInc
+				R1M_MinMax = Int(Steps)
 				ReDim R1F_MinMax(R1M_MinMax + 1)
 				ReDim R1A_MinMax(R1M_MinMax + 1)
-				Do_MaxMin(v1anlg, R1MaxAng, R1MinAng, R1F_MinMax, R1A_MinMax, R1M_MinMax)
+				Do_MaxMin(RField, R1MaxAng, R1MinAng, R1F_MinMax, R1A_MinMax, R1M_MinMax)
 				If SpecifyTwoRanges Then
-					minA = CDec(R2MaxAng - R2MinAng)
-					minA = minA / 1
-					R2M_MinMax = Int(minA)
+					Steps = CDec(R2MaxAng - R2MinAng)
+					Steps = Steps / MinInc
+					R2M_MinMax = Int(Steps)
 					ReDim R2F_MinMax(R2M_MinMax + 1)
 					ReDim R2A_MinMax(R2M_MinMax + 1)
-					Do_MaxMin(v1anlg, R2MaxAng, R2MinAng, R2F_MinMax, R2A_MinMax, R2M_MinMax)
+					Do_MaxMin(RField, R2MaxAng, R2MinAng, R2F_MinMax, R2A_MinMax, R2M_MinMax)
 				Else
 					R2M_MinMax = -1
 					ReDim R2A_MinMax(1)
@@ -308,15 +304,15 @@ Friend Class frmExport
 			' written once, and its field comes from the first list in the If order below.
 			Do While R1 <= R1M Or R2 <= R2M Or R1MinMax <= R1M_MinMax Or R2MinMax <= R2M_MinMax
 				
-				maxAngle = System.Math.Min(System.Math.Min(R1A(R1), R2A(R2)), System.Math.Min(R1A_MinMax(R1MinMax), R2A_MinMax(R2MinMax)))
+				NextAngle = System.Math.Min(System.Math.Min(R1A(R1), R2A(R2)), System.Math.Min(R1A_MinMax(R1MinMax), R2A_MinMax(R2MinMax)))
 				
-				If R1A(R1) = maxAngle Then
+				If R1A(R1) = NextAngle Then
 					FieldValue = R1F(R1)
-				ElseIf R2A(R2) = maxAngle Then 
+				ElseIf R2A(R2) = NextAngle Then 
 					FieldValue = R2F(R2)
-				ElseIf R1A_MinMax(R1MinMax) = maxAngle Then 
+				ElseIf R1A_MinMax(R1MinMax) = NextAngle Then 
 					FieldValue = R1F_MinMax(R1MinMax)
-				ElseIf R2A_MinMax(R2MinMax) = maxAngle Then 
+				ElseIf R2A_MinMax(R2MinMax) = NextAngle Then 
 					FieldValue = R2F_MinMax(R2MinMax)
 				End If
 				
@@ -324,14 +320,14 @@ Friend Class frmExport
 				ReDim Preserve AngleMiscList(j)
 				
 				FLDMiscList(j) = FieldValue
-				AngleMiscList(j) = maxAngle
+				AngleMiscList(j) = NextAngle
 				
 				j = j + 1
 				
-				If R1A(R1) = maxAngle Then R1 = R1 + 1
-				If R2A(R2) = maxAngle Then R2 = R2 + 1
-				If R1A_MinMax(R1MinMax) = maxAngle Then R1MinMax = R1MinMax + 1
-				If R2A_MinMax(R2MinMax) = maxAngle Then R2MinMax = R2MinMax + 1
+				If R1A(R1) = NextAngle Then R1 = R1 + 1
+				If R2A(R2) = NextAngle Then R2 = R2 + 1
+				If R1A_MinMax(R1MinMax) = NextAngle Then R1MinMax = R1MinMax + 1
+				If R2A_MinMax(R2MinMax) = NextAngle Then R2MinMax = R2MinMax + 1
 				
 			Loop
 			
@@ -354,41 +350,41 @@ Friend Class frmExport
 			ReDim AngleMiscList(j)
 			
 			For i = 0 To 360
-				v1anlg(i) = ExportVpolArray(i)
+				RField(i) = ExportVpolArray(i)
 			Next 
 			
 			filename = ExportVFileName
 			ReDim R1F(R1M + 1)
 			ReDim R1A(R1M + 1)
-			Do_Array(v1anlg, R1MaxAng, R1MinAng, R1Inc, R1A, R1F)
+			Do_Array(RField, R1MaxAng, R1MinAng, R1Inc, R1A, R1F)
 			
 			If SpecifyTwoRanges Then
-				minA = CDec(R2MaxAng - R2MinAng)
-				minA = minA / R2Inc
-				R2M = Int(minA)
+				Steps = CDec(R2MaxAng - R2MinAng)
+				Steps = Steps / R2Inc
+				R2M = Int(Steps)
 				ReDim R2F(R2M + 1)
 				ReDim R2A(R2M + 1)
-				Do_Array(v1anlg, R2MaxAng, R2MinAng, R2Inc, R2A, R2F)
+				Do_Array(RField, R2MaxAng, R2MinAng, R2Inc, R2A, R2F)
 			Else
 				R2M = -1
 				ReDim R2F(1)
 				ReDim R2A(1)
 			End If
 			
-			If EliminateMaxMin = True Then
-				minA = CDec(R1MaxAng - R1MinAng)
-				minA = minA / 1
-				R1M_MinMax = Int(minA)
+			If IncludeMaxMin = True Then
+				Steps = CDec(R1MaxAng - R1MinAng)
+				Steps = Steps / MinInc
+				R1M_MinMax = Int(Steps)
 				ReDim R1F_MinMax(R1M_MinMax + 1)
 				ReDim R1A_MinMax(R1M_MinMax + 1)
-				Do_MaxMin(v1anlg, R1MaxAng, R1MinAng, R1F_MinMax, R1A_MinMax, R1M_MinMax)
+				Do_MaxMin(RField, R1MaxAng, R1MinAng, R1F_MinMax, R1A_MinMax, R1M_MinMax)
 				If SpecifyTwoRanges Then
-					minA = CDec(R2MaxAng - R2MinAng)
-					minA = minA / 1
-					R2M_MinMax = Int(minA)
+					Steps = CDec(R2MaxAng - R2MinAng)
+					Steps = Steps / MinInc
+					R2M_MinMax = Int(Steps)
 					ReDim R2F_MinMax(R2M_MinMax + 1)
 					ReDim R2A_MinMax(R2M_MinMax + 1)
-					Do_MaxMin(v1anlg, R2MaxAng, R2MinAng, R2F_MinMax, R2A_MinMax, R2M_MinMax)
+					Do_MaxMin(RField, R2MaxAng, R2MinAng, R2F_MinMax, R2A_MinMax, R2M_MinMax)
 				Else
 					R2M_MinMax = -1
 					ReDim R2A_MinMax(1)
@@ -415,15 +411,15 @@ Friend Class frmExport
 			
 			Do While R1 <= R1M Or R2 <= R2M Or R1MinMax <= R1M_MinMax Or R2MinMax <= R2M_MinMax
 				
-				maxAngle = System.Math.Min(System.Math.Min(R1A(R1), R2A(R2)), System.Math.Min(R1A_MinMax(R1MinMax), R2A_MinMax(R2MinMax)))
+				NextAngle = System.Math.Min(System.Math.Min(R1A(R1), R2A(R2)), System.Math.Min(R1A_MinMax(R1MinMax), R2A_MinMax(R2MinMax)))
 				
-				If R1A(R1) = maxAngle Then
+				If R1A(R1) = NextAngle Then
 					FieldValue = R1F(R1)
-				ElseIf R2A(R2) = maxAngle Then 
+				ElseIf R2A(R2) = NextAngle Then 
 					FieldValue = R2F(R2)
-				ElseIf R1A_MinMax(R1MinMax) = maxAngle Then 
+				ElseIf R1A_MinMax(R1MinMax) = NextAngle Then 
 					FieldValue = R1F_MinMax(R1MinMax)
-				ElseIf R2A_MinMax(R2MinMax) = maxAngle Then 
+				ElseIf R2A_MinMax(R2MinMax) = NextAngle Then 
 					FieldValue = R2F_MinMax(R2MinMax)
 				End If
 				
@@ -431,14 +427,14 @@ Friend Class frmExport
 				ReDim Preserve AngleMiscList(j)
 				
 				FLDMiscList(j) = FieldValue
-				AngleMiscList(j) = maxAngle
+				AngleMiscList(j) = NextAngle
 				
 				j = j + 1
 				
-				If R1A(R1) = maxAngle Then R1 = R1 + 1
-				If R2A(R2) = maxAngle Then R2 = R2 + 1
-				If R1A_MinMax(R1MinMax) = maxAngle Then R1MinMax = R1MinMax + 1
-				If R2A_MinMax(R2MinMax) = maxAngle Then R2MinMax = R2MinMax + 1
+				If R1A(R1) = NextAngle Then R1 = R1 + 1
+				If R2A(R2) = NextAngle Then R2 = R2 + 1
+				If R1A_MinMax(R1MinMax) = NextAngle Then R1MinMax = R1MinMax + 1
+				If R2A_MinMax(R2MinMax) = NextAngle Then R2MinMax = R2MinMax + 1
 				
 			Loop
 			
@@ -452,7 +448,7 @@ Friend Class frmExport
 		
 	End Sub
 	
-	Sub Set_FileNAme()
+	Sub Set_FileName()
 		If rbBoth.Checked Or rbHorizontalOnly.Checked Then
 			' VSoft and EDX both use .Pat, so only the -H or -V suffix tells the files apart. If
 			' no file type is chosen, the label keeps its previous text.
@@ -558,14 +554,14 @@ Friend Class frmExport
 	End Sub
 	
 	Private Sub Polarization_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rbBoth.CheckedChanged, rbHorizontalOnly.CheckedChanged, rbVerticalOnly.CheckedChanged
-		If CType(eventSender, System.Windows.Forms.RadioButton).Checked Then Set_FileNAme()
+		If CType(eventSender, System.Windows.Forms.RadioButton).Checked Then Set_FileName()
 	End Sub
 	
 	Private Sub FileType_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rbCustom.CheckedChanged, rbEDX.CheckedChanged, rbRadiosoft.CheckedChanged, rbVSoft.CheckedChanged
 		' CheckedChanged also fires for the button losing its check. Acting only on the checked
 		' one runs the update once per change.
 		If CType(eventSender, System.Windows.Forms.RadioButton).Checked Then
-			Set_FileNAme()
+			Set_FileName()
 			If rbCustom.Checked Then
 				Me.Height = fmpvHeightCustom
 				gbCustom.Enabled = True
@@ -585,17 +581,17 @@ Friend Class frmExport
 	End Sub
 	
 	Private Sub TxtFilename_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFilename.TextChanged
-		Set_FileNAme()
+		Set_FileName()
 	End Sub
 	
-	Private Sub TxtR1Inc_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Increment.Leave
+	Private Sub txtRange1Increment_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Increment.Leave
 		' An empty box is left empty. Val reads it as 0 when saving, and Save_Custom rejects 0 as
 		' an increment.
 		If txtRange1Increment.Text = "" Then Exit Sub
 		txtRange1Increment.Text = (CShort(Val(txtRange1Increment.Text) / MinInc) * MinInc).ToString("0.###")
 	End Sub
 	
-	Private Sub TxtR1Max_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Max.Leave
+	Private Sub txtRange1Max_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Max.Leave
 		Dim R1Max As Double
 		If txtRange1Max.Text = "" Then Exit Sub
 		R1Max = Val(txtRange1Max.Text)
@@ -609,7 +605,7 @@ Friend Class frmExport
 		txtRange1Max.Text = (CShort(R1Max / MinInc) * MinInc).ToString("0.###")
 	End Sub
 	
-	Private Sub txtR1Min_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Min.Leave
+	Private Sub txtRange1Min_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange1Min.Leave
 		Dim R1Min As Double
 		If txtRange1Min.Text = "" Then Exit Sub
 		R1Min = Val(txtRange1Min.Text)
@@ -621,12 +617,12 @@ Friend Class frmExport
 		txtRange1Min.Text = (CShort(R1Min / MinInc) * MinInc).ToString("0.###")
 	End Sub
 	
-	Private Sub TxtR2Inc_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Inccrement.Leave
-		If txtRange2Inccrement.Text = "" Then Exit Sub
-		txtRange2Inccrement.Text = (CShort(Val(txtRange2Inccrement.Text) / MinInc) * MinInc).ToString("0.###")
+	Private Sub txtRange2Increment_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Increment.Leave
+		If txtRange2Increment.Text = "" Then Exit Sub
+		txtRange2Increment.Text = (CShort(Val(txtRange2Increment.Text) / MinInc) * MinInc).ToString("0.###")
 	End Sub
 	
-	Private Sub TxtR2Max_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Max.Leave
+	Private Sub txtRange2Max_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Max.Leave
 		Dim R2Max As Double
 		If txtRange2Max.Text = "" Then Exit Sub
 		R2Max = Val(txtRange2Max.Text)
@@ -638,7 +634,7 @@ Friend Class frmExport
 		txtRange2Max.Text = (CShort(R2Max / MinInc) * MinInc).ToString("0.###")
 	End Sub
 	
-	Private Sub TxtR2Min_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Min.Leave
+	Private Sub txtRange2Min_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRange2Min.Leave
 		Dim R2Min As Double
 		If txtRange2Min.Text = "" Then Exit Sub
 		R2Min = Val(txtRange2Min.Text)

@@ -110,14 +110,14 @@ Public Class ExportTests
                                        d.cbSpecifyTwoRanges.Checked = True
                                        d.txtRange2Min.Text = "50"
                                        d.txtRange2Max.Text = "40"
-                                       d.txtRange2Inccrement.Text = "5"
+                                       d.txtRange2Increment.Text = "5"
                                    End Sub)
                 Export("rbCustom", Sub(d)
                                        Range1(d, "0", "90", "30")
                                        d.cbSpecifyTwoRanges.Checked = True
                                        d.txtRange2Min.Text = "40"
                                        d.txtRange2Max.Text = "50"
-                                       d.txtRange2Inccrement.Text = "0"
+                                       d.txtRange2Increment.Text = "0"
                                    End Sub)
                 Dim Exists = "P-H.CSV already exists.  Do you want to replace it?"
                 Assert.Equal({"Please select a file type.", "Path not Found.", Exists,
@@ -209,7 +209,7 @@ Public Class ExportTests
                 Dialog.cbSpecifyTwoRanges.Checked = True
                 Dialog.txtRange2Min.Text = "30"
                 Dialog.txtRange2Max.Text = "60"
-                Dialog.txtRange2Inccrement.Text = "15"
+                Dialog.txtRange2Increment.Text = "15"
                 Dialog.Save_Custom()
                 Assert.Equal({"0.0,0.55", "10.0,0.65", "20.0,0.75", "30.0,0.85", "40.0,0.95", "45.0,1", "60.0,0.85"}, Lines("merged.csv"))
             End Sub)
