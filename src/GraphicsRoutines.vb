@@ -65,10 +65,16 @@ Module GraphicsRoutines
                 g.DrawString(i.ToString, LabelFont, Brushes.Black, PolarPoint(Centre, Radius + Margin / 2, i), strF)
             End If
         Next i
+        LabelFont.Dispose()
+        LightPen.Dispose()
+        DarkPen.Dispose()
+        strF.Dispose()
 
         ' The RMS field circle
         Dim RMSRadius As Single = PlotRadius(If(Style = PlotStyles.RelativeField, TargetHRMS, 20 * Log10(TargetHRMS)), Style, Top, Floor, Radius)
-        g.DrawEllipse(New Pen(RMSColor, 2), Centre.X - RMSRadius, Centre.Y - RMSRadius, 2 * RMSRadius, 2 * RMSRadius)
+        Using RMSPen As New Pen(RMSColor, 2)
+            g.DrawEllipse(RMSPen, Centre.X - RMSRadius, Centre.Y - RMSRadius, 2 * RMSRadius, 2 * RMSRadius)
+        End Using
 
         ' The patterns: H and V, or the larger of the two at each angle
         Dim HPoints(AzimArrayNum) As PointF
@@ -82,10 +88,14 @@ Module GraphicsRoutines
             End If
         Next i
         If Composite Then
-            g.DrawLines(New Pen(CompositeColor, 2), HPoints)
+            Using CompositePen As New Pen(CompositeColor, 2)
+                g.DrawLines(CompositePen, HPoints)
+            End Using
         Else
-            g.DrawLines(New Pen(VPattColor, 2), VPoints)
-            g.DrawLines(New Pen(HPattColor, 2), HPoints)
+            Using VPen As New Pen(VPattColor, 2), HPen As New Pen(HPattColor, 2)
+                g.DrawLines(VPen, VPoints)
+                g.DrawLines(HPen, HPoints)
+            End Using
         End If
 
         YOffset = YOffset + Size
